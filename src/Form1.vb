@@ -348,6 +348,7 @@ Private Sub zosIPLast_KeyPress(ByVal sender As Object, _
     Private Sub Form1_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         bFormClosing = True
         Me.AutoValidate = Windows.Forms.AutoValidate.Disable
+        e.Cancel = False
     End Sub
 
     Private Sub btnStop_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles btnStop.KeyPress

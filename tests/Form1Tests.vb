@@ -186,4 +186,13 @@ Public Class Form1Tests
         Press(f, "btnStop")
         Assert.True(f.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub ClosingTheWindowClosesItWhileABoxFails()
+        Dim f As Form1 = Start()
+        LeaveBox(f, "zosIPLast", "1", "GuestName")
+        f.Close()
+        Application.DoEvents()
+        Assert.True(f.IsDisposed)
+    End Sub
 End Class
