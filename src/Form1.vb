@@ -283,6 +283,10 @@ Private Sub zosIPLast_KeyPress(ByVal sender As Object, _
         HercFile.Dispose()
     End Sub
 
+    Private Sub zosIPLast_TextChanged(sender As Object, e As System.EventArgs) Handles zosIPLast.TextChanged
+        ' A changed value has to pass Validating again.
+        IPDone = False
+    End Sub
     Private Sub zosIPLast_Validated(sender As Object, e As System.EventArgs) Handles zosIPLast.Validated
         IPDone = True
         ErrBox.Visible = False
@@ -293,10 +297,11 @@ Private Sub zosIPLast_KeyPress(ByVal sender As Object, _
         If IPDone = True Then Exit Sub
 
         If zosIPLast.Text <> "" Then
-            ' KeyPress lets only digits and control keys through and MaxLength is 3, so typed text
-            ' converts to 0 to 999. Only 2 to 254 passes.
-            IPLen = zosIPLast.Text
-            Dim GuestIP As Integer = zosIPLast.Text
+            ' KeyPress lets only digits and control keys through and MaxLength is 3, but pasted text
+            ' skips KeyPress, so text that is not plain digits counts as 0. Only 2 to 254 passes.
+            Dim GuestIP As Integer
+            Integer.TryParse(zosIPLast.Text, Globalization.NumberStyles.None, Nothing, GuestIP)
+            IPLen = GuestIP
             If GuestIP >= 2 And GuestIP <= 254 Then
                 IPDone = True
                 e.Cancel = False

@@ -90,13 +90,18 @@ Public Class Form1Tests
     <InlineData("254")>
     Public Sub GuestIPLastPartPassesOnly2To254(good As String)
         Dim f As Form1 = Start()
-        For Each bad As String In {"", "1", "255"}
+        ' "ab" is pasted text, which the key filter does not see.
+        For Each bad As String In {"", "1", "255", "ab"}
             LeaveBox(f, "zosIPLast", bad, "GuestName")
             Assert.True(f.Controls("ErrBox").Visible, bad)
             Assert.True(f.Controls("zosIPLast").Focused, bad)
         Next
-        LeaveBox(f, "zosIPLast", good, "GuestName")
+        LeaveBox(f, "zosIPLast", good, "DomName")
         Assert.False(f.Controls("ErrBox").Visible)
+        ' A passed box is checked again when it is changed.
+        LeaveBox(f, "zosIPLast", "255", "DomName")
+        Assert.True(f.Controls("ErrBox").Visible)
+        Assert.True(f.Controls("zosIPLast").Focused)
         f.Dispose()
     End Sub
 
