@@ -338,6 +338,10 @@ Private Sub zosIPLast_KeyPress(ByVal sender As Object, _
         End If
     End Sub
 
+    Private Sub DomName_TextChanged(sender As Object, e As System.EventArgs) Handles DomName.TextChanged
+        ' A changed value has to pass Validating again.
+        DomDone = False
+    End Sub
     Private Sub DomName_Validated(sender As Object, e As System.EventArgs) Handles DomName.Validated
         DomDone = True
         ErrBox.Visible = False
