@@ -39,6 +39,7 @@ Private Sub Form1_Load(ByVal sender As Object, _
         Dim sVersion As String = "2.2.0.6"
         shostname = Dns.GetHostName()
         strIPAddress = GetIPv4Address()
+        strRouterIP = ""
         IPDone = False
         OPSysDone = False
         DomDone = False
@@ -53,7 +54,8 @@ Private Sub Form1_Load(ByVal sender As Object, _
                 Dim properties As IPInterfaceProperties = nic.GetIPProperties()
 
                 For Each gateway As GatewayIPAddressInformation In gateways
-                    strRouterIP = gateway.Address.ToString + vbCrLf
+                    ' Only an IPv4 router has the three octets that the guest address is built from.
+                    If gateway.Address.AddressFamily = AddressFamily.InterNetwork Then strRouterIP = gateway.Address.ToString + vbCrLf
                 Next
       
             End If
@@ -61,6 +63,8 @@ Private Sub Form1_Load(ByVal sender As Object, _
 
 
         Cononical = Split(strRouterIP, ".")
+        ' With no IPv4 router the three octets stay blank.
+        If UBound(Cononical) < 2 Then ReDim Preserve Cononical(2)
 
         strZOSIP = Cononical(0) & "." & Cononical(1) & "." & Cononical(2)
         ComputerName.Text = "Running on " & shostname
