@@ -50,8 +50,6 @@ Private Sub Form1_Load(ByVal sender As Object, _
                 AndAlso nic.OperationalStatus = OperationalStatus.Up Then
                 iptire = nic.GetIPProperties
                 gateways = iptire.GatewayAddresses
-                Dim uniCast As UnicastIPAddressInformationCollection = nic.GetIPProperties().UnicastAddresses
-                Dim properties As IPInterfaceProperties = nic.GetIPProperties()
 
                 For Each gateway As GatewayIPAddressInformation In gateways
                     ' Only an IPv4 router has the three octets that the guest address is built from.
