@@ -33,7 +33,7 @@ Private Sub Form1_Load(ByVal sender As Object, _
   ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim nics() As NetworkInterface = NetworkInterface.GetAllNetworkInterfaces()
-        Dim iptire As IPInterfaceProperties = Nothing
+        Dim ipProperties As IPInterfaceProperties = Nothing
         Dim gateways As GatewayIPAddressInformationCollection = Nothing
         Dim nic As NetworkInterface
         Dim sVersion As String = "2.2.0.6"
@@ -48,8 +48,8 @@ Private Sub Form1_Load(ByVal sender As Object, _
         For Each nic In nics
             If nic.NetworkInterfaceType <> NetworkInterfaceType.Loopback _
                 AndAlso nic.OperationalStatus = OperationalStatus.Up Then
-                iptire = nic.GetIPProperties
-                gateways = iptire.GatewayAddresses
+                ipProperties = nic.GetIPProperties
+                gateways = ipProperties.GatewayAddresses
 
                 For Each gateway As GatewayIPAddressInformation In gateways
                     ' Only an IPv4 router has the three octets that the guest address is built from.
